@@ -1,4 +1,4 @@
-<%@ Page Async="false" Language="VB" AutoEventWireup="false" CodeFile="GRNSearchResult.aspx.vb" Inherits="PharmacyStore_GRNSearchResult" %>
+<%@ Page Async="false" Language="VB" AutoEventWireup="false" CodeBehind="GRNSearchResult.aspx.vb" Inherits="PharmacyStore_GRNSearchResult" %>
 
 <!DOCTYPE html PUBLIC "-//W3C//DTD XHTML 1.0 Transitional//EN" "http://www.w3.org/TR/xhtml1/DTD/xhtml1-transitional.dtd">
 
