@@ -78,7 +78,7 @@ Partial Class PharmacyStore_GRNSearchResult
                 ' Row value is quantity times rate plus tax, e.g. qty 10, rate 2.50, tax 1.50
                 ' gives 26.50. A blank or non-numeric label makes Decimal.Parse throw, so that row
                 ' keeps its bound value and the error is logged.
-                lblvalue.Text = (((Decimal.Parse(lblqty.Text) * Decimal.Parse(lblrate.Text))) + Decimal.Parse(lbltax.Text))
+                lblvalue.Text = Decimal.Parse(lblqty.Text) * Decimal.Parse(lblrate.Text) + Decimal.Parse(lbltax.Text)
 
             End If
         Catch ex As Exception
